@@ -32,7 +32,7 @@ Public Class StartTests
         Assert.DoesNotContain("[frmMain]", about)
         Assert.Contains("LabelVersion: Version 1.00 - Nano BSC", about)
         Assert.Contains("LabelCompanyName: Northwind", about)
-        Assert.Contains("Application Description: " & vbCrLf & "Sizes the standby batteries", about)
+        Assert.Contains("Application Description: " & vbCrLf & "Standby battery sizing for the Nano panel", about)
 
         program.Click("FormAbout", "ButtonOK")
         Assert.DoesNotContain("[FormAbout]", program.WaitFor("frmMain"))

@@ -15,6 +15,8 @@ Friend Module Gui
 
     Public Class Reply
         Public Seen As Boolean
+        ''' <summary>The texts of the dialog's controls, a line each, as it was answered.</summary>
+        Public Text As String
         Friend ReadOnly Timer As New System.Windows.Forms.Timer With {.Interval = 50}
     End Class
 
@@ -59,6 +61,16 @@ Friend Module Gui
         End Get
     End Property
 
+    ''' <summary>The main window after New Configuration (answered Yes) and a 30 minute alarm.</summary>
+    Public Function Fresh() As frmMain
+        Dim form = Main
+        Dim reply = Answer("Clear The Current Configuration", button:="Yes")
+        Shortcut(form, Keys.Control Or Keys.N)
+        reply.Timer.Stop()
+        form.MinutesToolStripMenuItem.PerformClick()
+        Return form
+    End Function
+
     ''' <summary>
     ''' Waits for the next dialog with this title, types text into its text box or file name box,
     ''' and clicks the button.
@@ -72,6 +84,7 @@ Friend Module Gui
                 reply.Timer.Stop()
                 reply.Seen = True
                 Dim all = Descendants(dialog)
+                reply.Text = String.Join(vbLf, all.Select(Function(c) c.Text))
                 If text IsNot Nothing Then
                     Dim box = all.FirstOrDefault(Function(c) TypeOf c Is TextBox)
                     If box Is Nothing Then box = all.Where(Function(c) c.GetType() Is GetType(ComboBox)).OrderBy(Function(c) c.Top).First()

@@ -1,0 +1,110 @@
+''' <summary>Device counts on Loop 1 and device information, jobs 2 and 3.</summary>
+Public Class LoopTests
+
+    <Fact>
+    Public Sub TypingADigitOnADeviceSetsItsCountAndTheFigures()
+        Gui.Run(Sub()
+                    Dim main = Gui.Fresh()
+                    Dim detector = Gui.Node(main.TreeView1, "S-Quad Multisensor Detector")
+                    main.TreeView1.SelectedNode = detector
+                    Dim dialog = Gui.Answer("Input Device Count")
+                    Gui.Type(main.TreeView1, "5"c)
+
+                    Assert.Contains("(Maximum: 127)" & vbLf, dialog.Text)
+                    Assert.Contains(vbLf & "5" & vbLf, dialog.Text)
+                    Assert.Equal("5  -  S-Quad Multisensor Detector", detector.Text)
+                    Assert.Equal("S-Quad Devices - 5 devices", detector.Parent.Text)
+                    Assert.Equal("Loop 1 - 5 Devices, Standby units: 4,  Alarm units: 38", loopNodes(1).Text)
+                    Assert.Equal("Quiescent:  2.093W", main.lblquiescent.Text)
+                    Assert.Equal("Alarm:         2.783W", main.lblalarm.Text)
+                    Assert.Equal("63 Hours 23 Minutes", main.lblStandby.Text)
+                    Assert.Equal("2.67Ah for 24Hrs", main.lbl24hrs.Text)
+                    Assert.Equal("7.91Ah for 72Hrs", main.lbl72hrs.Text)
+                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SetDeviceCountFromTheContextMenu()
+        Gui.Run(Sub()
+                    Dim callPoint = Gui.Node(Gui.Fresh().TreeView1, "3X000 Manual Call Point")
+                    SetCount(callPoint, "12")
+
+                    Assert.Equal("12  -  3X000 Manual Call Point", callPoint.Text)
+                    Assert.Equal("3X000 Devices - 12 devices", callPoint.Parent.Text)
+                    Assert.StartsWith("Loop 1 - 12 Devices", loopNodes(1).Text)
+                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CountsOverTheTypeOrGroupOrLoopMaximumAreRefused()
+        Gui.Run(Sub()
+                    Dim main = Gui.Fresh()
+                    Dim detector = Gui.Node(main.TreeView1, "S-Quad Multisensor Detector")
+                    Dim refused = Gui.Answer("Device Count Exceeded")
+                    SetCount(detector, "128")
+                    Assert.True(refused.Seen)
+                    Assert.Equal("0  -  S-Quad Multisensor Detector", detector.Text)
+
+                    SetCount(Gui.Node(main.TreeView1, "S4-34410 Single Channel Input Interface (inc. zone)"), "20")
+                    Dim output = Gui.Node(main.TreeView1, "S4-34420 Single Channel Output Interface")
+                    refused = Gui.Answer("Device Count Exceeded")
+                    Assert.Contains("(Maximum: 12)", SetCount(output, "13").Text)
+                    Assert.True(refused.Seen)
+                    Assert.Equal(0, loopArray(1).deviceQuantities(output.Tag))
+                    SetCount(output, "12")
+                    Assert.Equal("12  -  S4-34420 Single Channel Output Interface", output.Text)
+
+                    SetCount(detector, "95")
+                    Dim callPoint = Gui.Node(main.TreeView1, "S-Quad Manual Call Point")
+                    refused = Gui.Answer("Loop Device Count Exceeded")
+                    SetCount(callPoint, "1")
+                    Assert.True(refused.Seen)
+                    Assert.Equal("0  -  S-Quad Manual Call Point", callPoint.Text)
+                    Assert.Equal(127, loopArray(1).totalDeviceCount)
+                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OverloadedLoopAndPanelTurnRedWithWarnings()
+        Gui.Run(Sub()
+                    Dim sounder = Gui.Node(Gui.Fresh().TreeView1, "S-Quad Loop Sounder")
+                    SetCount(sounder, "26")
+                    Assert.Equal(Color.Black, loopNodes(1).ForeColor)
+
+                    Dim loopWarning = Gui.Answer("Loop 1 Overloaded")
+                    SetCount(sounder, "27")
+                    Assert.True(loopWarning.Seen)
+                    Assert.Equal(Color.Red, loopNodes(1).ForeColor)
+                    Assert.Equal(Color.Black, nanoNode.ForeColor)
+
+                    Dim panelWarning = Gui.Answer("Nano Panel Overloaded")
+                    Gui.Answer("Loop 1 Overloaded")
+                    SetCount(sounder, "100")
+                    Assert.True(panelWarning.Seen)
+                    Assert.Equal(Color.Red, nanoNode.ForeColor)
+                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ShowDeviceInformationGivesTheDeviceFigures()
+        Gui.Run(Sub()
+                    Dim main = Gui.Fresh()
+                    Gui.RightClick(Gui.Node(main.TreeView1, "S-Quad Multisensor Detector"))
+                    Dim info = Gui.Answer("Loop Device Information")
+                    main.ShowDeviceInformationToolStripMenuItem.PerformClick()
+
+                    Assert.True(info.Seen)
+                    For Each figure In {"S-Quad Multisensor Detector", "300uA", "3000uA", "0.75", "7.5", "127"}
+                        Assert.Contains(vbLf & figure & vbLf, vbLf & info.Text & vbLf)
+                    Next
+                End Sub)
+    End Sub
+
+    ''' <summary>Right-click > Set device count on the device, answering the count dialog.</summary>
+    Private Function SetCount(ByVal device As TreeNode, ByVal count As String) As Gui.Reply
+        Gui.RightClick(device)
+        Dim dialog = Gui.Answer("Input Device Count", count)
+        Gui.Main.SetDeviceToolStripMenuItem.PerformClick()
+        Return dialog
+    End Function
+End Class

@@ -1,6 +1,3 @@
-Imports System.Reflection
-Imports System.Runtime.ExceptionServices
-Imports System.Threading
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
@@ -122,6 +119,45 @@ Friend Module Gui
         Dim tree = node.TreeView
         GetType(Control).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(tree, New Object() {New MouseEventArgs(MouseButtons.Right, 1, node.Bounds.X + 2, node.Bounds.Y + 2, 0)})
     End Sub
+
+    ''' <summary>The interface window as F9 shows it, after its own New Configuration and a 30 minute alarm.</summary>
+    Public Function InterfaceWindow() As frmInterface
+        Dim window = Global.NanoBSC.My.MyProject.Forms.frmInterface
+        If Not window.Visible Then Shortcut(Main, Keys.F9)
+        window.NewConfigurationToolStripMenuItem.PerformClick()
+        window.MinutesToolStripMenuItem1.PerformClick()
+        Return window
+    End Function
+
+    ''' <summary>A file in the tests' own temporary folder, deleted if it is there.</summary>
+    Public Function Scratch(ByVal name As String) As String
+        Dim folder = Path.Combine(Path.GetTempPath(), "nanobsc-tests")
+        Directory.CreateDirectory(folder)
+        File.Delete(Path.Combine(folder, name))
+        Return Path.Combine(folder, name)
+    End Function
+
+    ''' <summary>
+    ''' Does the action with a notepad first on PATH that runs stubs/notepad into a file, and gives
+    ''' the text that it showed.
+    ''' </summary>
+    Public Function Shown(ByVal action As Action) As String
+        Dim shownText = Scratch("shown.txt")
+        Dim notepad = Scratch("notepad")
+        Dim stub = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/notepad"))
+        File.WriteAllText(notepad, "#!/bin/sh" & vbLf & "'" & stub & "' ""$@"" > '" & shownText & ".part' && mv '" & shownText & ".part' '" & shownText & "'" & vbLf)
+        Process.Start("chmod", "+x " & notepad).WaitForExit()
+        Dim folder = Path.GetDirectoryName(notepad)
+        If Not Environment.GetEnvironmentVariable("PATH").StartsWith(folder) Then
+            Environment.SetEnvironmentVariable("PATH", folder & ":" & Environment.GetEnvironmentVariable("PATH"))
+        End If
+        action()
+        Dim watch = Stopwatch.StartNew()
+        Do Until File.Exists(shownText) OrElse watch.ElapsedMilliseconds > 10000
+            Thread.Sleep(50)
+        Loop
+        Return File.ReadAllText(shownText)
+    End Function
 
     ''' <summary>The tree node with this key.</summary>
     Public Function Node(ByVal tree As TreeView, ByVal key As String) As TreeNode

@@ -12,4 +12,17 @@ Public Class InterfaceTests
                     Assert.Equal("83 Hours 23 Minutes", window.lblStandby.Text)
                 End Sub)
     End Sub
+
+    <Fact>
+    Public Sub OpenReportShowsTheChosenInterfaceReportInNotepad()
+        Gui.Run(Sub()
+                    Dim window = Gui.InterfaceWindow()
+                    Dim report = Gui.Scratch("interface report.txt")
+                    Gui.Answer("Save Interface Report", report, "Save")
+                    Gui.Shortcut(window, Keys.F11)
+
+                    Gui.Answer("Open Report", report, "Open")
+                    Assert.Equal(File.ReadAllText(report), Gui.Shown(Sub() Gui.Shortcut(window, Keys.F2)))
+                End Sub)
+    End Sub
 End Class

@@ -1,4 +1,3 @@
-Imports System.Threading
 
 ''' <summary>
 ''' Starts NanoBSC.exe through its own Main in an application domain of its own, where it is the

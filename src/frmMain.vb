@@ -1000,6 +1000,7 @@ End_TreeView1_AfterSelect:
 
         loopCount = 0
         repeatCount = 0
+        auxSupplyCurrent = 0
 
         ' Master alarm circuits are numbered 1 and 2.
         For LoopCount1 = 1 To 2

@@ -756,8 +756,8 @@ Public Class frmInterface
         interfaceConfigSaved = True
     End Sub
     ''' <summary>
-    ''' The tree is not cleared here. Loaded channels are added after any already present and count
-    ''' against the same four-channel limit.
+    ''' The tree is cleared first, so the loaded channels replace those present rather than being
+    ''' counted with them against the four-channel limit.
     ''' </summary>
     Private Sub openConfiguration(ByVal filename As String)
         ' this sub opens the configuration file
@@ -769,6 +769,7 @@ Public Class frmInterface
         Dim tempString As String
         Dim nodeValues As nodeDataStructure
 
+        initialiseTree()
         ' first ignore the version information
         tempString = objReader.ReadLine()
         tempString = objReader.ReadLine()

@@ -47,7 +47,7 @@ Public Class currentEntry
 
         lblMaxMin.Text = Format(maxCurrent, "(Max ##0.00mA    ") + Format(minCurrent, "Min ##0.00mA)")
 
-        ' This blocks until closeForm hides the form, so current is set when this returns.
+        ' This blocks until closeForm closes the form, so current is set when this returns.
         Me.ShowDialog()     'Show form modally
 
     End Sub
@@ -64,7 +64,7 @@ Public Class currentEntry
     Private Sub closeForm(ByVal currentParam As Double)     'Use this private method when OK or cancel is pressed
         current = currentParam                              'Return the current entered
         txtCurrent.Focus()
-        Me.Hide()
+        Me.Close()
     End Sub
 
 End Class

@@ -242,6 +242,7 @@ Public Class InterfaceTests
         Assert.True(window.SetCurrentToolStripMenuItem.Available)
         Dim dialog = Gui.Answer("Current Entry - " & CType(channel.Tag, Object).nodeName, current)
         window.SetCurrentToolStripMenuItem.PerformClick()
+        Assert.True(window.Enabled)
         Return dialog
     End Function
 End Class

@@ -129,6 +129,14 @@ Friend Module Gui
         Return window
     End Function
 
+    ''' <summary>Right-click > Set device count on a device of the main window, answering the count dialog.</summary>
+    Public Function SetCount(ByVal device As TreeNode, ByVal count As String) As Reply
+        RightClick(device)
+        Dim dialog = Answer("Input Device Count", count)
+        Main.SetDeviceToolStripMenuItem.PerformClick()
+        Return dialog
+    End Function
+
     ''' <summary>A file in the tests' own temporary folder, deleted if it is there.</summary>
     Public Function Scratch(ByVal name As String) As String
         Dim folder = Path.Combine(Path.GetTempPath(), "nanobsc-tests")

@@ -27,7 +27,7 @@ Public Class LoopTests
     Public Sub SetDeviceCountFromTheContextMenu()
         Gui.Run(Sub()
                     Dim callPoint = Gui.Node(Gui.Fresh().TreeView1, "3X000 Manual Call Point")
-                    SetCount(callPoint, "12")
+                    Gui.SetCount(callPoint, "12")
 
                     Assert.Equal("12  -  3X000 Manual Call Point", callPoint.Text)
                     Assert.Equal("3X000 Devices - 12 devices", callPoint.Parent.Text)
@@ -41,23 +41,23 @@ Public Class LoopTests
                     Dim main = Gui.Fresh()
                     Dim detector = Gui.Node(main.TreeView1, "S-Quad Multisensor Detector")
                     Dim refused = Gui.Answer("Device Count Exceeded")
-                    SetCount(detector, "128")
+                    Gui.SetCount(detector, "128")
                     Assert.True(refused.Seen)
                     Assert.Equal("0  -  S-Quad Multisensor Detector", detector.Text)
 
-                    SetCount(Gui.Node(main.TreeView1, "S4-34410 Single Channel Input Interface (inc. zone)"), "20")
+                    Gui.SetCount(Gui.Node(main.TreeView1, "S4-34410 Single Channel Input Interface (inc. zone)"), "20")
                     Dim output = Gui.Node(main.TreeView1, "S4-34420 Single Channel Output Interface")
                     refused = Gui.Answer("Device Count Exceeded")
-                    Assert.Contains("(Maximum: 12)", SetCount(output, "13").Text)
+                    Assert.Contains("(Maximum: 12)", Gui.SetCount(output, "13").Text)
                     Assert.True(refused.Seen)
                     Assert.Equal(0, loopArray(1).deviceQuantities(output.Tag))
-                    SetCount(output, "12")
+                    Gui.SetCount(output, "12")
                     Assert.Equal("12  -  S4-34420 Single Channel Output Interface", output.Text)
 
-                    SetCount(detector, "95")
+                    Gui.SetCount(detector, "95")
                     Dim callPoint = Gui.Node(main.TreeView1, "S-Quad Manual Call Point")
                     refused = Gui.Answer("Loop Device Count Exceeded")
-                    SetCount(callPoint, "1")
+                    Gui.SetCount(callPoint, "1")
                     Assert.True(refused.Seen)
                     Assert.Equal("0  -  S-Quad Manual Call Point", callPoint.Text)
                     Assert.Equal(127, loopArray(1).totalDeviceCount)
@@ -68,18 +68,18 @@ Public Class LoopTests
     Public Sub OverloadedLoopAndPanelTurnRedWithWarnings()
         Gui.Run(Sub()
                     Dim sounder = Gui.Node(Gui.Fresh().TreeView1, "S-Quad Loop Sounder")
-                    SetCount(sounder, "26")
+                    Gui.SetCount(sounder, "26")
                     Assert.Equal(Color.Black, loopNodes(1).ForeColor)
 
                     Dim loopWarning = Gui.Answer("Loop 1 Overloaded")
-                    SetCount(sounder, "27")
+                    Gui.SetCount(sounder, "27")
                     Assert.True(loopWarning.Seen)
                     Assert.Equal(Color.Red, loopNodes(1).ForeColor)
                     Assert.Equal(Color.Black, nanoNode.ForeColor)
 
                     Dim panelWarning = Gui.Answer("Nano Panel Overloaded")
                     Gui.Answer("Loop 1 Overloaded")
-                    SetCount(sounder, "100")
+                    Gui.SetCount(sounder, "100")
                     Assert.True(panelWarning.Seen)
                     Assert.Equal(Color.Red, nanoNode.ForeColor)
                 End Sub)
@@ -99,12 +99,4 @@ Public Class LoopTests
                     Next
                 End Sub)
     End Sub
-
-    ''' <summary>Right-click > Set device count on the device, answering the count dialog.</summary>
-    Private Function SetCount(ByVal device As TreeNode, ByVal count As String) As Gui.Reply
-        Gui.RightClick(device)
-        Dim dialog = Gui.Answer("Input Device Count", count)
-        Gui.Main.SetDeviceToolStripMenuItem.PerformClick()
-        Return dialog
-    End Function
 End Class

@@ -71,7 +71,7 @@ Public Class MainWindowTests
         Gui.Run(Sub()
                     Dim main = Gui.Fresh()
                     Dim detector = Gui.Node(main.TreeView1, "S-Quad Multisensor Detector")
-                    SetCount(detector, "5")
+                    Gui.SetCount(detector, "5")
                     SetCurrent(Gui.Node(main.TreeView1, "Aux supply"), "100")
                     main.txtSite.Text = "Old site"
 
@@ -205,10 +205,10 @@ Public Class MainWindowTests
     Private Sub BuildPanel(ByVal main As frmMain)
         main.txtSite.Text = "Test site"
         main.txtContractor.Text = "Test contractor"
-        SetCount(Gui.Node(main.TreeView1, "S-Quad Multisensor Detector"), "5")
-        SetCount(Gui.Node(main.TreeView1, "S-Cubed Loop Sounder"), "3")
-        SetCount(Gui.Node(main.TreeView1, "3X000 Manual Call Point"), "2")
-        SetCount(Gui.Node(main.TreeView1, "S4-34420 Single Channel Output Interface"), "1")
+        Gui.SetCount(Gui.Node(main.TreeView1, "S-Quad Multisensor Detector"), "5")
+        Gui.SetCount(Gui.Node(main.TreeView1, "S-Cubed Loop Sounder"), "3")
+        Gui.SetCount(Gui.Node(main.TreeView1, "3X000 Manual Call Point"), "2")
+        Gui.SetCount(Gui.Node(main.TreeView1, "S4-34420 Single Channel Output Interface"), "1")
         SetCurrent(Gui.Node(main.TreeView1, "Circuit 1"), "120")
         SetCurrent(Gui.Node(main.TreeView1, "Circuit 2"), "80")
         AddRepeatPanel()
@@ -253,11 +253,4 @@ Public Class MainWindowTests
         Gui.Main.SetCircuitCurrentToolStripMenuItem.PerformClick()
         Return dialog
     End Function
-
-    ''' <summary>Right-click > Set device count, answering the count dialog.</summary>
-    Private Sub SetCount(ByVal device As TreeNode, ByVal count As String)
-        Gui.RightClick(device)
-        Gui.Answer("Input Device Count", count)
-        Gui.Main.SetDeviceToolStripMenuItem.PerformClick()
-    End Sub
 End Class

@@ -137,6 +137,20 @@ Friend Module Gui
         Return dialog
     End Function
 
+    ''' <summary>
+    ''' Writes a report through its shortcut, naming it in the save dialog, which opens in the
+    ''' window's reports folder, and gives its text.
+    ''' </summary>
+    Public Function WriteReport(ByVal form As Form, ByVal key As Keys, ByVal title As String, ByVal folder As String) As String
+        Dim written = folder & "\test report.txt"
+        File.Delete(written)
+        Answer(title, "test report", "Save")
+        Shortcut(form, key)
+        Dim text = File.ReadAllText(written)
+        File.Delete(written)
+        Return text
+    End Function
+
     ''' <summary>A file in the tests' own temporary folder, deleted if it is there.</summary>
     Public Function Scratch(ByVal name As String) As String
         Dim folder = Path.Combine(Path.GetTempPath(), "nanobsc-tests")

@@ -132,7 +132,7 @@ Public Class InterfaceTests
         Gui.Run(Sub()
                     Dim window = Gui.InterfaceWindow()
                     BuildInterface(window)
-                    Dim report = WriteReport(window)
+                    Dim report = Gui.WriteReport(window, Keys.F11, "Save Interface Report", window.interfaceReportsFolder)
                     Assert.Contains("Site name:".PadRight(30) & "Test site" & vbCrLf, report)
                     Assert.Contains("Zone (zone in fire)".PadRight(30) & "25.00mA".PadRight(10) & "2.00mA" & vbCrLf &
                                     "Zone".PadRight(30) & "1.50mA".PadRight(10) & "1.50mA" & vbCrLf, report)
@@ -151,11 +151,11 @@ Public Class InterfaceTests
                     SetCurrent(window, Channels(window)(0), "40")
                     Assert.Equal("27 Hours 23 Minutes", window.lblStandby.Text)
                     Assert.Equal(Color.Orange, window.ProgressBarStandby.ForeColor)
-                    Assert.Contains("This interface meets the standby requirements", WriteReport(window))
+                    Assert.Contains("This interface meets the standby requirements", Gui.WriteReport(window, Keys.F11, "Save Interface Report", window.interfaceReportsFolder))
 
                     SetCurrent(window, Channels(window)(0), "60")
                     Assert.Equal(Color.Red, window.lblStandby.ForeColor)
-                    Assert.Contains("This interface does not meet the standby requirements", WriteReport(window))
+                    Assert.Contains("This interface does not meet the standby requirements", Gui.WriteReport(window, Keys.F11, "Save Interface Report", window.interfaceReportsFolder))
                 End Sub)
     End Sub
 
@@ -208,17 +208,6 @@ Public Class InterfaceTests
         Return String.Join(vbLf, window.txtSite.Text, window.txtContractor.Text, window.lblAlarmTime.Text, window.lblquiescent.Text, window.lblalarm.Text,
                            window.lblStandby.Text, window.lbl24hrs.Text, window.lbl72hrs.Text, window.TreeView1.Nodes(0).Text,
                            String.Join(vbLf, Channels(window).Select(Function(n) n.Text)))
-    End Function
-
-    ''' <summary>Report > Generate report into the folder the dialog opens in, read back.</summary>
-    Private Function WriteReport(ByVal window As frmInterface) As String
-        Dim written = window.interfaceReportsFolder & "\test report.txt"
-        File.Delete(written)
-        Gui.Answer("Save Interface Report", "test report", "Save")
-        window.GenerateReportToolStripMenuItem.PerformClick()
-        Dim text = File.ReadAllText(written)
-        File.Delete(written)
-        Return text
     End Function
 
     Private Function Channels(ByVal window As frmInterface) As List(Of TreeNode)

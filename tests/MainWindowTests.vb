@@ -119,7 +119,7 @@ Public Class MainWindowTests
         Gui.Run(Sub()
                     Dim main = Gui.Fresh()
                     BuildPanel(main)
-                    Dim report = WriteReport(main, Keys.F11, "Save Short Report", shortReportsFolder)
+                    Dim report = Gui.WriteReport(main, Keys.F11, "Save Short Report", shortReportsFolder)
                     Assert.Contains("Site name:                                        Test site" & vbCrLf, report)
                     Assert.Contains("Contractor:                                       Test contractor" & vbCrLf, report)
                     Assert.Contains("Repeat panels:                                    1" & vbCrLf, report)
@@ -137,7 +137,7 @@ Public Class MainWindowTests
         Gui.Run(Sub()
                     Dim main = Gui.Fresh()
                     BuildPanel(main)
-                    Dim report = WriteReport(main, Keys.F12, "Save Full Report", fullReportsFolder)
+                    Dim report = Gui.WriteReport(main, Keys.F12, "Save Full Report", fullReportsFolder)
                     Assert.Contains("Integrated Loops                                  1" & vbCrLf, report)
                     For index = 1 To deviceTypeCount
                         Assert.Contains(deviceArray(index).description.PadRight(76) & loopArray(1).deviceQuantities(index) & vbCrLf, report)
@@ -160,7 +160,7 @@ Public Class MainWindowTests
                     Assert.Equal("19 Hours 06 Minutes", main.lblStandby.Text)
                     Assert.Equal(Color.Red, main.lblStandby.ForeColor)
                     Assert.Equal(Color.Red, main.ProgressBarStandby.ForeColor)
-                    Assert.Contains("This system does not meet the standby requirements", WriteReport(main, Keys.F11, "Save Short Report", shortReportsFolder))
+                    Assert.Contains("This system does not meet the standby requirements", Gui.WriteReport(main, Keys.F11, "Save Short Report", shortReportsFolder))
                 End Sub)
     End Sub
 
@@ -227,17 +227,6 @@ Public Class MainWindowTests
                 nodes.Push(child)
             Next
         Loop
-        Return text
-    End Function
-
-    ''' <summary>Writes a report through its shortcut into the folder the dialog opens in, and reads it.</summary>
-    Private Function WriteReport(ByVal main As frmMain, ByVal key As Keys, ByVal title As String, ByVal folder As String) As String
-        Dim written = folder & "\test report.txt"
-        File.Delete(written)
-        Gui.Answer(title, "test report", "Save")
-        Gui.Shortcut(main, key)
-        Dim text = File.ReadAllText(written)
-        File.Delete(written)
         Return text
     End Function
 

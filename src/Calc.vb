@@ -117,13 +117,14 @@ Module Calc
                     deviceCurrent = deviceArray(deviceType).alarmCurrent / 1000000 'change to amps
 
                     'calculate loop current - multiply no of devices by device current
+                    ' Devices past maxInFire are not in fire and draw their standby figures.
                     If deviceQuantity > deviceArray(deviceType).maxInFire Then
                         loopArray(l).alarmCurrent += (deviceCurrent * deviceArray(deviceType).maxInFire)
-                        loopArray(l).alarmCurrent += (deviceCurrent * (deviceQuantity - deviceArray(deviceType).maxInFire))
+                        loopArray(l).alarmCurrent += (deviceArray(deviceType).quiescentCurrent / 1000000 * (deviceQuantity - deviceArray(deviceType).maxInFire))
 
                         'Load Units*********
                         loopArray(l).alarmLoadUnits += (deviceArray(deviceType).alarmUnits * deviceArray(deviceType).maxInFire)
-                        loopArray(l).alarmLoadUnits += (deviceArray(deviceType).alarmUnits * (deviceQuantity - deviceArray(deviceType).maxInFire))
+                        loopArray(l).alarmLoadUnits += (deviceArray(deviceType).quiescentUnits * (deviceQuantity - deviceArray(deviceType).maxInFire))
                     Else
                         loopArray(l).alarmCurrent += (deviceCurrent * deviceQuantity)
 
@@ -203,10 +204,10 @@ Module Calc
                 'calculate loop current - multiply no of devices by device current
                 If deviceQuantity > deviceArray(deviceType).maxInFire Then
                     lineCurrent += (deviceCurrent * deviceArray(deviceType).maxInFire)
-                    lineCurrent += (deviceCurrent * (deviceQuantity - deviceArray(deviceType).maxInFire))
+                    lineCurrent += (quiescentDeviceCurrent * (deviceQuantity - deviceArray(deviceType).maxInFire))
 
                     lineLoad += (deviceArray(deviceType).alarmUnits * deviceArray(deviceType).maxInFire)
-                    lineLoad += (deviceArray(deviceType).alarmUnits * (deviceQuantity - deviceArray(deviceType).maxInFire))
+                    lineLoad += (deviceArray(deviceType).quiescentUnits * (deviceQuantity - deviceArray(deviceType).maxInFire))
                 Else
                     lineCurrent += (deviceCurrent * deviceQuantity)
                     lineLoad += (deviceArray(deviceType).alarmUnits * deviceQuantity)

@@ -67,7 +67,18 @@ Public Class LoopTests
     <Fact>
     Public Sub OverloadedLoopAndPanelTurnRedWithWarnings()
         Gui.Run(Sub()
-                    Dim sounder = Gui.Node(Gui.Fresh().TreeView1, "S-Quad Loop Sounder")
+                    Dim main = Gui.Fresh()
+                    Dim sounder = Gui.Node(main.TreeView1, "S-Quad Loop Sounder")
+                    Dim callPoint = Gui.Node(main.TreeView1, "3X000 Manual Call Point")
+                    Gui.SetCount(sounder, "25")
+                    Dim noWarning = Gui.Answer("Loop 1 Overloaded")
+                    Gui.SetCount(callPoint, "12")
+                    noWarning.Timer.Stop()
+                    Assert.False(noWarning.Seen)
+                    Assert.Equal("Loop 1 - 37 Devices, Standby units: 22,  Alarm units: 972", loopNodes(1).Text)
+                    Assert.Equal("Alarm:         21.893W", main.lblalarm.Text)
+                    Gui.SetCount(callPoint, "0")
+
                     Gui.SetCount(sounder, "26")
                     Assert.Equal(Color.Black, loopNodes(1).ForeColor)
 

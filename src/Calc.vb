@@ -252,9 +252,10 @@ Module Calc
             EN54Part14 = True
             BS5839Part1 = True
         Else
-            ' ProgressBar.Value accepts only 0 to 100, so result must not be negative here. 36
-            ' hours gives 50, and the conversion to Integer rounds.
-            frmMain.ProgressBarStandby.Value = (result / 72) * 100
+            ' ProgressBar.Value accepts only 0 to 100, so a negative result, an alarm load larger
+            ' than the battery can give, shows as an empty bar. 36 hours gives 50, and the
+            ' conversion to Integer rounds.
+            frmMain.ProgressBarStandby.Value = Math.Max(0, (result / 72) * 100)
 
             If result < 24 Then
                 frmMain.ProgressBarStandby.ForeColor = Color.Red

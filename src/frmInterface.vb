@@ -396,7 +396,8 @@ Public Class frmInterface
             Interface_BS5839Part1 = True
         Else
             ' The bar is scaled to 72 hours. For example, 36 hours of standby shows as 50.
-            ProgressBarStandby.Value = CInt((requirements / THREE_DAY_TIME) * 100)
+            ' A negative time, an alarm load larger than the battery can give, shows as 0.
+            ProgressBarStandby.Value = Math.Max(0, CInt((requirements / THREE_DAY_TIME) * 100))
 
             ' The below-24 test must come before the below-30 test. In this order, under 24 fails
             ' both standards, 24 to under 30 meets BS5839 only, and 30 or more meets both. The

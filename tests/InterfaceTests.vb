@@ -156,6 +156,13 @@ Public Class InterfaceTests
                     SetCurrent(window, Channels(window)(0), "60")
                     Assert.Equal(Color.Red, window.lblStandby.ForeColor)
                     Assert.Contains("This interface does not meet the standby requirements", Gui.WriteReport(window, Keys.F11, "Save Interface Report", window.interfaceReportsFolder))
+
+                    Add(window, window.AddSectorToolStripMenuItem)
+                    SetCurrent(window, Channels(window)(1), "500")
+                    SetCurrent(window, Channels(window)(0), "250")
+                    window.MinutesToolStripMenuItem4.PerformClick()
+                    Assert.StartsWith("-1 Hours", window.lblStandby.Text)
+                    Assert.Equal(0, window.ProgressBarStandby.Value)
                 End Sub)
     End Sub
 

@@ -93,6 +93,12 @@ Public Class LoopTests
                     Gui.SetCount(sounder, "100")
                     Assert.True(panelWarning.Seen)
                     Assert.Equal(Color.Red, nanoNode.ForeColor)
+
+                    Gui.Answer("Nano Panel Overloaded")
+                    main.MinutesToolStripMenuItem2.PerformClick()
+                    Assert.StartsWith("-4 Hours", main.lblStandby.Text)
+                    Assert.Equal(0, main.ProgressBarStandby.Value)
+                    Assert.Equal(Color.Red, main.lblStandby.ForeColor)
                 End Sub)
     End Sub
 

@@ -38,7 +38,7 @@ Public Class frmInterface
     Const MAX_CURRENT_ZONE As Double = 2.5 ' Max zone current in standby
     Const MIN_CURRENT_ZONE As Double = 0 ' Min zone current in standby
 
-    Const INPUT_CURRENT As Double = 0.02 ' current consumption for an input or local input is 20mA
+    Const INPUT_CURRENT As Double = 20 ' current consumption for an input or local input is 20mA
 
     Const ZONE_IN_ALARM_CURRENT As Double = 25.0 ' When a zone is in alarm, a maximum of 25mA can be drawn
     ' NB: the other sector channels draw their configured alarm current also.

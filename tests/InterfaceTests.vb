@@ -28,7 +28,7 @@ Public Class InterfaceTests
                     Add(window, window.AddAuxSupplyToolStripMenuItem)
                     Assert.Equal({"Input", "Sector - please set current", "Zone - please set current", "Unused", "Aux Supply - please set current"},
                                  Channels(window).Select(Function(n) n.Text).ToArray())
-                    Assert.Equal("Mains Powered Interface  -  Quiescent : 20mA  -  Alarm : 45mA", window.TreeView1.Nodes(0).Text)
+                    Assert.Equal("Mains Powered Interface  -  Quiescent : 40mA  -  Alarm : 65mA", window.TreeView1.Nodes(0).Text)
                 End Sub)
     End Sub
 
@@ -139,7 +139,8 @@ Public Class InterfaceTests
                     Assert.Contains("Sector".PadRight(30) & "100.00mA".PadRight(10) & "0.00mA" & vbCrLf, report)
                     Assert.Contains("Standby time:".PadRight(30) & window.lblStandby.Text & vbCrLf, report)
                     Assert.Contains("Alarm time: 30 minutes", report)
-                    Assert.Equal("Mains Powered Interface  -  Quiescent : 23.5mA  -  Alarm : 146.5mA", window.TreeView1.Nodes(0).Text)
+                    Assert.Contains("Input".PadRight(30) & "20.00mA".PadRight(10) & "20.00mA" & vbCrLf, report)
+                    Assert.Equal("Mains Powered Interface  -  Quiescent : 43.5mA  -  Alarm : 166.5mA", window.TreeView1.Nodes(0).Text)
                 End Sub)
     End Sub
 

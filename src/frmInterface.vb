@@ -723,7 +723,8 @@ Public Class frmInterface
         objWriter.Write(Application.ProductVersion & vbCrLf)
         objWriter.Write(txtSite.Text & vbCrLf)
         objWriter.Write(txtContractor.Text & vbCrLf)
-        objWriter.Write(alarmTime & vbCrLf)
+        ' Numbers are written with a point whatever the culture, as Val reads them back.
+        objWriter.Write(alarmTime.ToString(Globalization.CultureInfo.InvariantCulture) & vbCrLf)
         objWriter.Write(interfaceNode.Nodes.Count & vbCrLf)
 
         For Each objNode In interfaceNode.Nodes
@@ -733,16 +734,16 @@ Public Class frmInterface
                 Case "Sector"
                     objWriter.Write("Sector" & vbCrLf) ' the object name is written to the file
                     ' A sector's current lives only in aCurrent, because its qCurrent is always 0.
-                    objWriter.Write(nodeValues.aCurrent & vbCrLf) 'the current is printed here in the text file.
+                    objWriter.Write(nodeValues.aCurrent.ToString(Globalization.CultureInfo.InvariantCulture) & vbCrLf) 'the current is printed here in the text file.
                 Case "Aux Supply"
                     objWriter.Write("Aux Supply" & vbCrLf) ' the object name is written to the file
-                    objWriter.Write(nodeValues.qCurrent & vbCrLf) 'the current is printed here in the text file.
+                    objWriter.Write(nodeValues.qCurrent.ToString(Globalization.CultureInfo.InvariantCulture) & vbCrLf) 'the current is printed here in the text file.
                 Case "Zone"
                     objWriter.Write("Zone" & vbCrLf)
-                    objWriter.Write(nodeValues.qCurrent & vbCrLf)
+                    objWriter.Write(nodeValues.qCurrent.ToString(Globalization.CultureInfo.InvariantCulture) & vbCrLf)
                 Case "Input"
                     objWriter.Write("Input" & vbCrLf)
-                    objWriter.Write(nodeValues.qCurrent & vbCrLf)
+                    objWriter.Write(nodeValues.qCurrent.ToString(Globalization.CultureInfo.InvariantCulture) & vbCrLf)
                 Case "Unused"
                     objWriter.Write("Unused" & vbCrLf)
                     ' A zero is written so that every channel still takes two lines, which

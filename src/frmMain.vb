@@ -426,15 +426,16 @@ End_TreeView1_AfterSelect:
         filewriter.Write(txtSite.Text & vbCrLf)
         filewriter.Write(txtContractor.Text & vbCrLf)
 
-        filewriter.Write(alarmTime & vbCrLf)
+        ' Numbers are written with a point whatever the culture, as Val reads them back.
+        filewriter.Write(alarmTime.ToString(Globalization.CultureInfo.InvariantCulture) & vbCrLf)
 
         For loopNum = 1 To 1
             filewriter.Write(loopFitted(loopNum) & vbCrLf)
         Next loopNum
 
         filewriter.Write(repeatCount & vbCrLf)
-        filewriter.Write(masterAlarmCurrents(1) & vbCrLf)
-        filewriter.Write(masterAlarmCurrents(2) & vbCrLf)
+        filewriter.Write(masterAlarmCurrents(1).ToString(Globalization.CultureInfo.InvariantCulture) & vbCrLf)
+        filewriter.Write(masterAlarmCurrents(2).ToString(Globalization.CultureInfo.InvariantCulture) & vbCrLf)
         filewriter.Write(accFitted & vbCrLf)
 
         ' The number of quantity lines depends on deviceTypeCount at save time. A file saved with

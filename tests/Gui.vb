@@ -49,6 +49,19 @@ Friend Module Gui
         If failure IsNot Nothing Then ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
+    ''' <summary>Runs the body as Run does, on a system whose decimal separator is a comma.</summary>
+    Public Sub RunWithCommaDecimals(ByVal body As Action)
+        Run(Sub()
+                Dim culture = Thread.CurrentThread.CurrentCulture
+                Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+                Try
+                    body()
+                Finally
+                    Thread.CurrentThread.CurrentCulture = culture
+                End Try
+            End Sub)
+    End Sub
+
     ''' <summary>The main window, shown as the splash screen shows it.</summary>
     Public ReadOnly Property Main As frmMain
         Get

@@ -103,7 +103,7 @@ Public Class InterfaceTests
 
     <Fact>
     Public Sub SaveThenOpenConfigurationGivesBackTheTreeAndFigures()
-        Gui.Run(Sub()
+        Gui.RunWithCommaDecimals(Sub()
                     Dim window = Gui.InterfaceWindow()
                     BuildInterface(window)
                     window.MinutesToolStripMenuItem3.PerformClick()

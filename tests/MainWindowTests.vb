@@ -94,9 +94,10 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub SaveThenOpenConfigurationGivesBackTheTreeAndFigures()
-        Gui.Run(Sub()
+        Gui.RunWithCommaDecimals(Sub()
                     Dim main = Gui.Fresh()
                     BuildPanel(main)
+                    main.MinutesToolStripMenuItem2.PerformClick()
                     Dim before = Describe(main)
                     Dim saved = configFolder & "\test panel.cfg"
                     File.Delete(saved)
@@ -109,7 +110,7 @@ Public Class MainWindowTests
                     Gui.Answer("Open System Configuration", "test panel.cfg", "Open")
                     Gui.Shortcut(main, Keys.F1)
                     Assert.Equal(before, Describe(main))
-                    Assert.True(main.MinutesToolStripMenuItem1.Checked)
+                    Assert.True(main.MinutesToolStripMenuItem2.Checked)
                     File.Delete(saved)
                 End Sub)
     End Sub

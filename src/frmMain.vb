@@ -1001,7 +1001,6 @@ End_TreeView1_AfterSelect:
 
         loopCount = 0
         repeatCount = 0
-        auxSupplyCurrent = 0
 
         ' Master alarm circuits are numbered 1 and 2.
         For LoopCount1 = 1 To 2
@@ -1075,7 +1074,9 @@ End_TreeView1_AfterSelect:
     End Sub
 
     Private Sub addAuxSupply()
-        ' The key "Aux supply" stays fixed while the text changes once a current is set.
+        ' The key "Aux supply" stays fixed while the text changes once a current is set. The new
+        ' node shows no current, so none is counted until one is set; a .cfg holds none.
+        auxSupplyCurrent = 0
         auxSupplyNode = nanoNode.Nodes.Add("Aux supply", "Aux Supply (24V)", "circuit", "circuit")
         auxSupplyNode.ContextMenuStrip = Me.ContextMenuSetCurrent
         auxSupplyNode.Tag = "Aux supply"

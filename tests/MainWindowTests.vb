@@ -106,6 +106,7 @@ Public Class MainWindowTests
                     Assert.True(File.Exists(saved))
 
                     Gui.Fresh()
+                    SetCurrent(Gui.Node(main.TreeView1, "Aux supply"), "100")
                     Assert.NotEqual(before, Describe(main))
                     Gui.Answer("Open System Configuration", "test panel.cfg", "Open")
                     Gui.Shortcut(main, Keys.F1)

@@ -44,8 +44,8 @@ Module deviceRead
                     CurrentRow = MyDeviceReader.ReadFields()
 
 
-                    ' Only malformed lines are caught here. A file that ends mid-record makes
-                    ' ReadFields return Nothing, and the next index raises outside this handler.
+                    ' A file that ends mid-record makes ReadFields return Nothing, and the next
+                    ' index raises; that record is skipped like a malformed line.
                     Try
                         'catergory
                         CurrentRow = MyDeviceReader.ReadFields()
@@ -89,9 +89,12 @@ Module deviceRead
 
                     Catch ex As FileIO.MalformedLineException
                         MsgBox("Line " & ex.Message & "is not valid and will be skipped.")
+                    Catch ex As NullReferenceException
+                        MsgBox(temp & " ends before its record is complete. The record will be skipped.")
                     End Try
 
                 Loop
+                MyDeviceReader.Close()
             End If
         Next
     End Sub

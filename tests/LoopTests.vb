@@ -1,4 +1,4 @@
-''' <summary>Device counts on Loop 1 and device information, jobs 2 and 3.</summary>
+''' <summary>Device counts on Loop 1, the device files they come from and device information, jobs 1 to 3.</summary>
 Public Class LoopTests
 
     <Fact>
@@ -99,6 +99,26 @@ Public Class LoopTests
                     Assert.StartsWith("-4 Hours", main.lblStandby.Text)
                     Assert.Equal(0, main.ProgressBarStandby.Value)
                     Assert.Equal(Color.Red, main.lblStandby.ForeColor)
+                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ADeviceFileThatEndsMidRecordIsSkipped()
+        Gui.Run(Sub()
+                    Dim types = deviceTypeCount
+                    Dim devices = CType(deviceArray.Clone(), VariablesPanel.deviceStructure())
+                    Dim truncated = Path.Combine(Application.StartupPath, "devices", "zz-truncated.txt")
+                    File.WriteAllLines(truncated, File.ReadAllLines(Path.Combine(Application.StartupPath, "devices", "squad-mcp.txt")).Take(6))
+                    Try
+                        Dim skipped = Gui.Answer("NanoBSC")
+                        readDeviceTypes()
+                        Assert.True(skipped.Seen)
+                        Assert.Equal(types, Enumerable.Range(1, deviceTypeCount).Count(Function(index) deviceArray(index).inuse))
+                    Finally
+                        File.Delete(truncated)
+                        deviceTypeCount = types
+                        deviceArray = devices
+                    End Try
                 End Sub)
     End Sub
 

@@ -18,9 +18,9 @@ Public Class currentEntry
     End Sub
 
     Private Sub txtCurrent_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCurrent.TextChanged
-        ' Val reads only the leading number and gives 0 for empty or non-numeric text, so with a
-        ' positive minimum such text fails the check and is cleared.
-        If Val(txtCurrent.Text) < minCurrent Or Val(txtCurrent.Text) > maxCurrent Then
+        ' Only a value over the maximum is cleared, as further digits cannot bring it back. One
+        ' under the minimum may still grow into range, and closeForm deals with it if it does not.
+        If Val(txtCurrent.Text) > maxCurrent Then
             txtCurrent.Text = ""
         End If
     End Sub
@@ -62,6 +62,9 @@ Public Class currentEntry
     End Sub
 
     Private Sub closeForm(ByVal currentParam As Double)     'Use this private method when OK or cancel is pressed
+        ' An entry under the minimum, as empty text is once the minimum is above 0, keeps the
+        ' original current.
+        If currentParam < minCurrent Then currentParam = originalCurrent
         current = currentParam                              'Return the current entered
         txtCurrent.Focus()
         Me.Close()

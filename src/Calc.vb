@@ -280,7 +280,7 @@ Module Calc
         result = battery24(quiescentCurrent, alarmCurrent, alarmTime)
         ' The format "###.##" drops a leading zero, so 0.5 shows as ".5Ah".
         frmMain.lbl24hrs.Text = Format(result, "###.##Ah") & " for 24Hrs"
-        result = battery30(quiescentCurrent, alarmCurrent, alarmTime)
+        result = battery72(quiescentCurrent, alarmCurrent, alarmTime)
         frmMain.lbl72hrs.Text = Format(result, "###.##Ah") & " for 72Hrs"
 
     End Sub
@@ -316,7 +316,7 @@ Module Calc
     ''' Sizes the battery for 72 hours (36 * 2) of standby plus the alarm period; the result is
     ''' shown on lbl72hrs.
     ''' </summary>
-    Public Function battery30(ByVal quiescent_current As Double, ByVal alarm_current As Double, ByVal alarm_time As Single) As Double
+    Public Function battery72(ByVal quiescent_current As Double, ByVal alarm_current As Double, ByVal alarm_time As Single) As Double
         Dim alarm_derate As Double
         Dim result As Double
         Dim derate_factor As Double
@@ -333,7 +333,7 @@ Module Calc
             derate_factor = (1 - ((1 - alarm_derate) * derate_factor))
             result = (((36 * 2) * quiescent_current) + (alarm_current * alarm_time)) / (0.8 * derate_factor)
         End If
-        battery30 = result
+        battery72 = result
     End Function
 
 
@@ -348,7 +348,7 @@ Module Calc
         If alarm_derate = 1 Then
             result = ((24 * quiescent_current) + (alarm_current * alarm_time)) / 0.8
         Else
-            ' Same as battery30 but over 24 hours: 0.1 A standby and 1 A for 0.5 give (2.4 + 0.5)
+            ' Same as battery72 but over 24 hours: 0.1 A standby and 1 A for 0.5 give (2.4 + 0.5)
             ' / (0.8 * 1.0052) = 3.61.
             derate_factor = alarm_time / 24
             derate_factor = (1 - ((1 - alarm_derate) * derate_factor))

@@ -428,7 +428,7 @@ Public Class frmInterface
         ' generate requirements for 24hrs and 72hrs.
         requirements = battery24(interfaceQuiescentCurrent / 1000, interfaceAlarmCurrent / 1000, alarmTime)
         lbl24hrs.Text = Format(requirements, "##0.##Ah") & " for 24Hrs"
-        requirements = battery30(interfaceQuiescentCurrent / 1000, interfaceAlarmCurrent / 1000, alarmTime)
+        requirements = battery72(interfaceQuiescentCurrent / 1000, interfaceAlarmCurrent / 1000, alarmTime)
         lbl72hrs.Text = Format(requirements, "##0.##Ah") & " for 72Hrs"
     End Sub
     Private Function calculateQuiescentCurrent() As Double

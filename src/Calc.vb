@@ -20,9 +20,9 @@ Module Calc
         ' Fixed system draw is counted once, however many loops there are: 0.084 A, plus the aux
         ' supply given in mA, plus 0.035 A per repeater. With 150 mA aux and 2 repeaters this is
         ' 0.084 + 0.15 + 0.07 = 0.304 A.
-        quiescentSystemCurrent += 0.084
+        quiescentSystemCurrent += mainControlBoardCurrent
         quiescentSystemCurrent += auxSupplyCurrent / 1000
-        quiescentSystemCurrent += 0.035 * repeatCount
+        quiescentSystemCurrent += rs485QuiescentCurrent * repeatCount
         quiescentCurrent += quiescentSystemCurrent
 #End Region
 
@@ -54,9 +54,9 @@ Module Calc
             loopArray(l).quiescentCurrentFromLoop = loopArray(l).quiescentCurrent * 1000
             ' Scales the loop draw to the current taken from the 24 V supply: 0.1 A on the loop
             ' gives 0.1 * 43.5 / 0.85 / 24 = 0.213 A.
-            lineCurrent = loopArray(l).quiescentCurrent * 43.5
-            lineCurrent = lineCurrent / 0.85
-            loopArray(l).quiescentCurrent = (lineCurrent / 24)
+            lineCurrent = loopArray(l).quiescentCurrent * forty_vrail_voltage_quiescent
+            lineCurrent = lineCurrent / loop_efficiency_factor_quiescent
+            loopArray(l).quiescentCurrent = (lineCurrent / battery_nominal_voltage)
 
             'add loop total to overall current
             quiescentCurrent += loopArray(l).quiescentCurrent
@@ -69,7 +69,7 @@ Module Calc
         Dim watts As Double
         frmMain.ToolTip1.SetToolTip(frmMain.lblquiescent, "Quiescent current: " & (Format(quiescentCurrent, "0.000A")))
         ' Watts are taken at a flat 24 V, so 0.5 A shows as 12.000W.
-        watts = quiescentCurrent * 24
+        watts = quiescentCurrent * battery_nominal_voltage
         frmMain.lblquiescent.Text = Format(watts, "Quiescent:  0.000W")
 
     End Sub
@@ -91,11 +91,11 @@ Module Calc
         alarmSystemCurrent = 0.0
 
 #Region "Nano Base system"
-        alarmSystemCurrent += 0.084
+        alarmSystemCurrent += mainControlBoardCurrent
         alarmSystemCurrent += auxSupplyCurrent / 1000
         ' Repeaters draw 0.065 A each in alarm against 0.035 A in standby; both master alarm
         ' currents are given in mA.
-        alarmSystemCurrent += 0.065 * repeatCount
+        alarmSystemCurrent += rs485AlarmCurrent * repeatCount
         alarmSystemCurrent += masterAlarmCurrents(1) / 1000
         alarmSystemCurrent += masterAlarmCurrents(2) / 1000
         alarmCurrent += alarmSystemCurrent
@@ -137,9 +137,9 @@ Module Calc
             loopArray(l).alarmCurrentFromLoop = loopArray(l).alarmCurrent * 1000
             ' Alarm uses its own factors: 0.1 A on the loop gives 0.1 * 46 / 0.9 / 24 = 0.213 A
             ' from the supply.
-            lineCurrent = loopArray(l).alarmCurrent * 46
-            lineCurrent = lineCurrent / 0.9
-            loopArray(l).alarmCurrent = (lineCurrent / 24)
+            lineCurrent = loopArray(l).alarmCurrent * forty_vrail_voltage_alarm
+            lineCurrent = lineCurrent / loop_efficiency_factor_alarm
+            loopArray(l).alarmCurrent = (lineCurrent / battery_nominal_voltage)
 
             'add loop total to overall current
             alarmCurrent += loopArray(l).alarmCurrent
@@ -148,12 +148,12 @@ Module Calc
         'display/calculation watatage
         Dim watts As Double
         frmMain.ToolTip1.SetToolTip(frmMain.lblalarm, "Alarm current: " & (Format(alarmCurrent, "0.000A")))
-        watts = alarmCurrent * 24
+        watts = alarmCurrent * battery_nominal_voltage
         frmMain.lblalarm.Text = Format(watts, "Alarm:         0.000W")
 
         ' The limit is tested on the supply-side total, system draw included, not on any single
         ' loop.
-        If alarmCurrent > 3.15 Then
+        If alarmCurrent > maxNanoPanelCurrent Then
             warningNode.ForeColor = System.Drawing.Color.Red
             MsgBox("Nano panel overloaded. Please reduce loading.", MsgBoxStyle.Information, "Nano Panel Overloaded")
         Else
@@ -216,7 +216,7 @@ Module Calc
         Next
 
         'check count
-        If lineLoad > 1001 Or lineCurrent > 0.4001 Or quiescentLineCurrent > 0.4001 Or quiescentLineLoad > 1001 Then
+        If lineLoad > maxLoopAlarmUnits Or lineCurrent > maxLoopAlarmCurrent Or quiescentLineCurrent > maxLoopAlarmCurrent Or quiescentLineLoad > maxLoopAlarmUnits Then
             ' Load units are microamps / 400, so 1000 units is 0.4 A. The margins of 0.0001 A and
             ' 1 unit let a loop sit exactly at 0.4 A or 1000 units without a warning.
             MsgBox("This loop is overloaded and may not function correctly.", _
@@ -239,7 +239,7 @@ Module Calc
     Public Sub calcStandby()
         Dim result As Double
         'standby time
-        result = batterySubCalc(quiescentCurrent, alarmCurrent, 7, alarmTime)
+        result = batterySubCalc(quiescentCurrent, alarmCurrent, batteryCapacityAh, alarmTime)
         frmMain.lblStandby.Text = convertTime(result)
 
         If result > 72 Then
@@ -290,10 +290,7 @@ Module Calc
     '********************************************************
     Private Function get_alarm_derate(ByVal alarm_current_temp) As Object
         ' Returns 1.25 whatever current is passed in.
-        Dim derate_value
-
-        derate_value = 1.25
-        Return derate_value
+        Return alarm_load_multiplier
     End Function
 
     ''' <summary>
@@ -306,7 +303,7 @@ Module Calc
         Dim result3 As Double
 
 
-        result2 = ((battery_capacity * 0.8) - ((alarm_current * alarm_time) * 1.25))
+        result2 = ((battery_capacity * derate_percentage) - ((alarm_current * alarm_time) * alarm_load_multiplier))
         result3 = result2 / quiescent_current
 
         batterySubCalc = result3
@@ -325,13 +322,13 @@ Module Calc
         alarm_derate = get_alarm_derate(alarm_current)
 
         If alarm_derate = 1 Then
-            result = ((((36 * 2) * quiescent_current) + (alarm_current * alarm_time)) / 0.8)
+            result = ((((36 * 2) * quiescent_current) + (alarm_current * alarm_time)) / derate_percentage)
         Else
             ' With a derate of 1.25 the factor is 1 + 0.25 * alarm_time / 72. For 0.1 A standby
             ' and 1 A for 0.5: (7.2 + 0.5) / (0.8 * 1.0017) = 9.61.
             derate_factor = alarm_time / (36 * 2)
             derate_factor = (1 - ((1 - alarm_derate) * derate_factor))
-            result = (((36 * 2) * quiescent_current) + (alarm_current * alarm_time)) / (0.8 * derate_factor)
+            result = (((36 * 2) * quiescent_current) + (alarm_current * alarm_time)) / (derate_percentage * derate_factor)
         End If
         battery72 = result
     End Function
@@ -346,13 +343,13 @@ Module Calc
         alarm_derate = get_alarm_derate(alarm_current)
 
         If alarm_derate = 1 Then
-            result = ((24 * quiescent_current) + (alarm_current * alarm_time)) / 0.8
+            result = ((24 * quiescent_current) + (alarm_current * alarm_time)) / derate_percentage
         Else
             ' Same as battery72 but over 24 hours: 0.1 A standby and 1 A for 0.5 give (2.4 + 0.5)
             ' / (0.8 * 1.0052) = 3.61.
             derate_factor = alarm_time / 24
             derate_factor = (1 - ((1 - alarm_derate) * derate_factor))
-            result = ((24 * quiescent_current) + (alarm_current * alarm_time)) / (0.8 * derate_factor)
+            result = ((24 * quiescent_current) + (alarm_current * alarm_time)) / (derate_percentage * derate_factor)
         End If
         battery24 = result
     End Function

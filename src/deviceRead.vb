@@ -78,8 +78,8 @@ Module deviceRead
                         CurrentRow = MyDeviceReader.ReadFields()
                         deviceArray(readerCounter).alarmCurrent = Val(CurrentRow(0))
                         'quiescent and Alarm Current Load Units ****** 400mA = 1 Unit ******
-                        deviceArray(readerCounter).alarmUnits = 1 / (400 / deviceArray(readerCounter).alarmCurrent)
-                        deviceArray(readerCounter).quiescentUnits = 1 / (400 / deviceArray(readerCounter).quiescentCurrent)
+                        deviceArray(readerCounter).alarmUnits = 1 / (loadUnit / deviceArray(readerCounter).alarmCurrent)
+                        deviceArray(readerCounter).quiescentUnits = 1 / (loadUnit / deviceArray(readerCounter).quiescentCurrent)
 
                         'set inuse flag
                         deviceArray(readerCounter).inuse = True

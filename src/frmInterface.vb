@@ -367,8 +367,8 @@ Public Class frmInterface
     Private Sub calculatePowers()
         ' Currents are held in mA and the supply is taken as 24V. For example, 20mA gives 24 *
         ' 0.02 = 0.48W.
-        interfaceQuiescentPower = 24 * (interfaceQuiescentCurrent / 1000) ' calculate quiescent power
-        interfaceAlarmPower = 24 * (interfaceAlarmCurrent / 1000) ' calculate alarm power
+        interfaceQuiescentPower = battery_nominal_voltage * (interfaceQuiescentCurrent / 1000) ' calculate quiescent power
+        interfaceAlarmPower = battery_nominal_voltage * (interfaceAlarmCurrent / 1000) ' calculate alarm power
 
         lblquiescent.Text = Format(interfaceQuiescentPower, "Quiescent: ##0.000W")
         lblalarm.Text = Format(interfaceAlarmPower, "Alarm:        ##0.000W")

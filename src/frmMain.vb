@@ -31,18 +31,18 @@ Public Class frmMain
         readDeviceTypes()
 
         Dim I As Integer
-        For I = 1 To 1
+        For I = 1 To maxLoopCardCount
             ReDim loopArray(I).deviceQuantities(deviceTypeCount)
         Next I
         ' These arrays run 0 To 1, and only index 1, the single loop, is used.
-        ReDim loopNodes(0 To 1)
-        ReDim squadDeviceNode(0 To 1)
-        ReDim squadInterfaceNode(0 To 1)
-        ReDim scubedNode(0 To 1)
-        ReDim node3x000(0 To 1)
+        ReDim loopNodes(0 To maxLoopCardCount)
+        ReDim squadDeviceNode(0 To maxLoopCardCount)
+        ReDim squadInterfaceNode(0 To maxLoopCardCount)
+        ReDim scubedNode(0 To maxLoopCardCount)
+        ReDim node3x000(0 To maxLoopCardCount)
 
         ' The second index is the device type, and types start at 1.
-        ReDim deviceNodes(0 To 1, deviceTypeCount)
+        ReDim deviceNodes(0 To maxLoopCardCount, deviceTypeCount)
 
         createUserDirectories()
 
@@ -196,7 +196,7 @@ End_TreeView1_AfterSelect:
 
         ' Only one repeat panel can be powered from the panel; a second request only shows a
         ' message.
-        If repeatCount < 1 Then
+        If repeatCount < maxRS485repeats Then
             repeatNode = nanoNode.Nodes.Add("RS485 Repeat Panel", "RS485 Repeat Panel", "Repeat", "Repeat")
             repeatCount += 1
 
@@ -206,7 +206,7 @@ End_TreeView1_AfterSelect:
             ' the reduced allowance.
             checkAuxSupply()
         Else
-            MsgBox("Only " & 1 & " RS485 Repeat Panel(s) can be Nano powered", MsgBoxStyle.Information, "RS485 Repeat Panel Count")
+            MsgBox("Only " & maxRS485repeats & " RS485 Repeat Panel(s) can be Nano powered", MsgBoxStyle.Information, "RS485 Repeat Panel Count")
         End If
 
         configSaved = False
@@ -429,7 +429,7 @@ End_TreeView1_AfterSelect:
         ' Numbers are written with a point whatever the culture, as Val reads them back.
         filewriter.Write(alarmTime.ToString(Globalization.CultureInfo.InvariantCulture) & vbCrLf)
 
-        For loopNum = 1 To 1
+        For loopNum = 1 To maxLoopCardCount
             filewriter.Write(loopFitted(loopNum) & vbCrLf)
         Next loopNum
 
@@ -609,8 +609,8 @@ End_TreeView1_AfterSelect:
         If tempGroup IsNot Nothing Then
             If tempGroup.Text = "Nano Panel" Then
 
-                If loopCount <= 1 Then
-                    For I = 1 To 1
+                If loopCount <= maxLoopCardCount Then
+                    For I = 1 To maxLoopCardCount
                         ' Takes the first slot not yet fitted and zeroes its quantities. N is then
                         ' reused to carry that slot number.
                         If loopFitted(I) = False Then
@@ -830,7 +830,7 @@ End_TreeView1_AfterSelect:
         ' many blocks as were written.
         loopCount = 0
 
-        For loopNum = 1 To 1
+        For loopNum = 1 To maxLoopCardCount
 
             loopFitted(loopNum) = CBool(readFile.ReadLine())
             If loopFitted(loopNum) Then
@@ -890,7 +890,7 @@ End_TreeView1_AfterSelect:
         initialiseTree()
 
 
-        For loopCount1 = 1 To 1
+        For loopCount1 = 1 To maxLoopCardCount
 
             If loopFitted(loopCount1) = True Then
                 loopNode = nanoNode.Nodes.Add("Loop " & loopCount1, "Loop " & loopCount1 & " - 0 Devices", "Card", "Card")
@@ -1003,11 +1003,11 @@ End_TreeView1_AfterSelect:
         repeatCount = 0
 
         ' Master alarm circuits are numbered 1 and 2.
-        For LoopCount1 = 1 To 2
+        For LoopCount1 = 1 To maxMasterAlarms
             masterAlarmCurrents(LoopCount1) = 0
         Next
 
-        For LoopCount1 = 1 To 1
+        For LoopCount1 = 1 To maxLoopCardCount
             loopFitted(LoopCount1) = False
             For devCount = 1 To deviceTypeCount
                 loopArray(LoopCount1).deviceQuantities(devCount) = 0
@@ -1149,7 +1149,7 @@ End_TreeView1_AfterSelect:
     Private Sub checkAuxSupply()
         ' The aux limit of 200mA less the 65mA repeat panel alarm current leaves 135mA. For
         ' example, 150mA is over that and is reset to 0.
-        If auxSupplyCurrent > (200 - Int(65)) Then
+        If auxSupplyCurrent > (MAX_AUX_SUPPLY - 65) Then
             MsgBox("Aux supply exceeded with RS485 repeat panel attached. Aux supply current will be set to 0mA.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Aux Supply Exceeded")
             auxSupplyCurrent = 0
             auxSupplyNode.Text = "Aux supply: " & auxSupplyCurrent & "mA"

@@ -12,7 +12,7 @@ Public Class input
         ' Val reads only a leading number, so empty or non-numeric text gives 0 and "12abc" gives
         ' 12.
         If Val(txtInput.Text) > maxAllowed Then
-            MsgBox(errorString, 64, "Device Count Exceeded")
+            MsgBox(errorString, MsgBoxStyle.Information, "Device Count Exceeded")
             DialogResult = System.Windows.Forms.DialogResult.Cancel
             ' A rejected entry clears this type's count on the loop rather than keeping the old
             ' one.
@@ -25,11 +25,11 @@ Public Class input
         frmMain.totalDeviceCount(loopNum)
         ' The 127 cap covers all device types on the loop, after the per-type and group limits
         ' pass.
-        If loopArray(loopNum).totalDeviceCount <= 127 Then
+        If loopArray(loopNum).totalDeviceCount <= MAX_DEVICES Then
             DialogResult = System.Windows.Forms.DialogResult.OK
         Else
             MsgBox("Device count exceeded for this loop, device count not set.", _
-             64, "Loop Device Count Exceeded")
+             MsgBoxStyle.Information, "Loop Device Count Exceeded")
             DialogResult = System.Windows.Forms.DialogResult.Cancel
             loopArray(loopNum).deviceQuantities(currentSelection) = 0
         End If

@@ -62,16 +62,16 @@ Public Class inputMA
         LabelDescription.Text = "Set " & circuitDescr & " current"
         Select Case circuitDescription
             Case "Master alarm circuit 1"
-                maxCurrent = 200
+                maxCurrent = masterAlarmMaxCircuitCurrent
             Case "Master alarm circuit 2"
-                maxCurrent = 200
+                maxCurrent = masterAlarmMaxCircuitCurrent
             Case "Aux supply"
                 If repeatCount = 0 Then
-                    maxCurrent = 200
+                    maxCurrent = MAX_AUX_SUPPLY
 
                 Else
                     ' With repeaters fitted the aux limit is 200 - 65 = 135 mA.
-                    maxCurrent = 200 - Int(65)
+                    maxCurrent = MAX_AUX_SUPPLY - 65
 
                 End If
         End Select

@@ -6,7 +6,6 @@ Public Class FormAbout
         LabelVersion.Text = String.Format(LabelVersion.Text, My.Application.Info.Version.Major, My.Application.Info.Version.Minor, My.Application.Info.Version.Build, My.Application.Info.Version.Revision)
         LabelVersion.Text += " - " & My.Application.Info.Trademark
         LabelCopyright.Text = My.Application.Info.Copyright
-        LabelCopyright.Text = My.Application.Info.Copyright
         LabelPartNumber.Text = "Northwind part number: 2250-087"
         LabelCompanyName.Text = My.Application.Info.CompanyName
         TextBoxDescription.Text = "Application Description: " & vbNewLine & My.Application.Info.Description

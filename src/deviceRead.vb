@@ -61,14 +61,14 @@ Module deviceRead
                         deviceArray(readerCounter).tooltip = CurrentRow(0)
                         'constraint
                         CurrentRow = MyDeviceReader.ReadFields()
-                        ' Val gives 0 for text that is not numeric, and CInt rounds.
-                        deviceArray(readerCounter).constraint = CInt(Val(CurrentRow(0)))
+                        ' Val gives 0 for text that is not numeric, and the Integer fields round it.
+                        deviceArray(readerCounter).constraint = Val(CurrentRow(0))
                         'channel count
                         CurrentRow = MyDeviceReader.ReadFields()
-                        deviceArray(readerCounter).channelCount = CInt(Val(CurrentRow(0)))
+                        deviceArray(readerCounter).channelCount = Val(CurrentRow(0))
                         'max in fire
                         CurrentRow = MyDeviceReader.ReadFields()
-                        deviceArray(readerCounter).maxInFire = CInt(Val(CurrentRow(0)))
+                        deviceArray(readerCounter).maxInFire = Val(CurrentRow(0))
 
                         'currents
                         'quiescent current

@@ -175,7 +175,6 @@ Public Class frmInterface
     End Function
     Private Function addAuxSupply() As TreeNode
         ' this function adds an aux supply
-        Dim auxSupplyNode As TreeNode
         Dim nodeValues As nodeDataStructure
 
         ' int this function only one aux is allowed. Therefore, put a check in place to see if it has already been added
@@ -300,7 +299,7 @@ Public Class frmInterface
     Private Sub SetCurrentToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SetCurrentToolStripMenuItem.Click
         ' this private sub dictates the flow of operations when a user sets a current 
         Dim tempCurrent As Double
-        Dim interfaceNodeValues, nodeValues As nodeDataStructure
+        Dim nodeValues As nodeDataStructure
         nodeValues = TreeView1.SelectedNode.Tag ' first we get the data associated with this particular node
 
         If nodeValues.currentAdjustable Then ' we only want to set the current if this node is adjustable.
@@ -342,10 +341,9 @@ Public Class frmInterface
                     nodeValues.aCurrent = currentEntry.current
             End Select
             nodeValues.aCurrent = currentEntry.current
-            TreeView1.SelectedNode.Text = nodeValues.nodeName & " - " & CStr(nodeValues.aCurrent) & "mA" ' update the node name, add the current
+            TreeView1.SelectedNode.Text = nodeValues.nodeName & " - " & nodeValues.aCurrent & "mA" ' update the node name, add the current
             TreeView1.SelectedNode.Tag = nodeValues
             ' Do some calculations based on the current.
-            interfaceNodeValues = interfaceNode.Tag ' retrieve information about the interface - this is essential if testing of limits is to be done by the entry form
             updateCurrents() ' carry out the calculations to display the standby time
         End If
         Refresh()
@@ -397,7 +395,7 @@ Public Class frmInterface
         Else
             ' The bar is scaled to 72 hours. For example, 36 hours of standby shows as 50.
             ' A negative time, an alarm load larger than the battery can give, shows as 0.
-            ProgressBarStandby.Value = Math.Max(0, CInt((requirements / THREE_DAY_TIME) * 100))
+            ProgressBarStandby.Value = Math.Max(0, (requirements / THREE_DAY_TIME) * 100)
 
             ' The below-24 test must come before the below-30 test. In this order, under 24 fails
             ' both standards, 24 to under 30 meets BS5839 only, and 30 or more meets both. The
@@ -496,7 +494,7 @@ Public Class frmInterface
         MinutesToolStripMenuItem3.Checked = False
         MinutesToolStripMenuItem4.Checked = False
         alarmTime = 0.5
-        lblAlarmTime.Text = "+ " & CStr(alarmTime * 60) & " minutes alarm"
+        lblAlarmTime.Text = "+ " & alarmTime * 60 & " minutes alarm"
         updateCurrents()
 
     End Sub
@@ -506,7 +504,7 @@ Public Class frmInterface
         MinutesToolStripMenuItem3.Checked = False
         MinutesToolStripMenuItem4.Checked = False
         alarmTime = 1
-        lblAlarmTime.Text = "+ " & CStr(alarmTime * 60) & " minutes alarm"
+        lblAlarmTime.Text = "+ " & alarmTime * 60 & " minutes alarm"
         updateCurrents()
     End Sub
     Private Sub setAlarmTime90mins()
@@ -515,7 +513,7 @@ Public Class frmInterface
         MinutesToolStripMenuItem3.Checked = True
         MinutesToolStripMenuItem4.Checked = False
         alarmTime = 1.5
-        lblAlarmTime.Text = "+ " & CStr(alarmTime * 60) & " minutes alarm"
+        lblAlarmTime.Text = "+ " & alarmTime * 60 & " minutes alarm"
         updateCurrents()
     End Sub
     Private Sub setAlarmTime120mins()
@@ -524,7 +522,7 @@ Public Class frmInterface
         MinutesToolStripMenuItem3.Checked = False
         MinutesToolStripMenuItem4.Checked = True
         alarmTime = 2
-        lblAlarmTime.Text = "+ " & CStr(alarmTime * 60) & " minutes alarm"
+        lblAlarmTime.Text = "+ " & alarmTime * 60 & " minutes alarm"
         updateCurrents()
     End Sub
 
@@ -671,7 +669,7 @@ Public Class frmInterface
         objWriter.Write(pack("Capacity for 24hrs:", EN54PART14_TIME) & lbl24hrs.Text & vbCrLf)
         objWriter.Write(pack("Capacity for 72hrs:", EN54PART14_TIME) & lbl72hrs.Text & vbCrLf)
         objWriter.Write(vbCrLf)
-        objWriter.Write("Alarm time: " & CStr(alarmTime * 60) & " minutes" & vbCrLf)
+        objWriter.Write("Alarm time: " & alarmTime * 60 & " minutes" & vbCrLf)
         objWriter.Write(vbCrLf)
         objWriter.Write("----------------------------------------------------------------" & vbCrLf)
         objWriter.Write(vbCrLf)
@@ -792,7 +790,7 @@ Public Class frmInterface
         ElseIf alarmTime = 2 Then
             setAlarmTime120mins()
         End If
-        no_of_objects = CInt(Val(objReader.ReadLine()))
+        no_of_objects = Val(objReader.ReadLine())
         ' now read in the configuration from disk
 
         For message = 1 To no_of_objects
@@ -805,7 +803,7 @@ Public Class frmInterface
                     nodeValues = node.Tag
                     nodeValues.aCurrent = Current
                     nodeValues.qCurrent = 0
-                    node.Text = nodeValues.nodeName & " - " & CStr(nodeValues.aCurrent) & "mA" ' update the node name, add the current
+                    node.Text = nodeValues.nodeName & " - " & nodeValues.aCurrent & "mA" ' update the node name, add the current
                     node.Tag = nodeValues
                     ' The shared sector budget is rebuilt from the loaded values, so later edits
                     ' offer the right allowance.
@@ -816,14 +814,14 @@ Public Class frmInterface
                     nodeValues = node.Tag
                     nodeValues.aCurrent = Current
                     nodeValues.qCurrent = Current
-                    node.Text = nodeValues.nodeName & " - " & CStr(nodeValues.aCurrent) & "mA" ' make sure it updates the project tree adequately 
+                    node.Text = nodeValues.nodeName & " - " & nodeValues.aCurrent & "mA" ' make sure it updates the project tree adequately 
                     node.Tag = nodeValues
                 Case "Aux Supply"
                     node = addAuxSupply()
                     nodeValues = node.Tag
                     nodeValues.aCurrent = Current
                     nodeValues.qCurrent = Current
-                    node.Text = nodeValues.nodeName & " - " & CStr(nodeValues.aCurrent) & "mA" ' make sure it updates the project tree adequately 
+                    node.Text = nodeValues.nodeName & " - " & nodeValues.aCurrent & "mA" ' make sure it updates the project tree adequately 
                     node.Tag = nodeValues
                 Case "Input"
                     node = addInput()

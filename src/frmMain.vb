@@ -161,8 +161,6 @@ End_TreeView1_AfterSelect:
             loopArray(loopNum).totalDeviceCount += loopArray(loopNum).deviceQuantities(devCount)
         Next devCount
 
-        loopArray(loopNum).totalDeviceCount = loopArray(loopNum).totalDeviceCount
-
     End Sub
 
     ''' <summary>
@@ -266,7 +264,7 @@ End_TreeView1_AfterSelect:
                     ' The caret goes after the typed digit so further keys in the dialog append to
                     ' it.
                     input.txtInput.SelectionStart = 1
-                    Dim dialogueBoxResult As New DialogResult
+                    Dim dialogueBoxResult As DialogResult
 
                     dialogueBoxResult = input.ShowDialog()
                     If dialogueBoxResult = Windows.Forms.DialogResult.OK Then
@@ -455,8 +453,7 @@ End_TreeView1_AfterSelect:
 
     Private Sub AboutToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem1.Click
 
-        Dim Me_Form As Form = Me
-        fade(Me_Form, True)
+        fade(Me, True)
 
         Me.Hide()
         FormAbout.Show()
@@ -599,7 +596,7 @@ End_TreeView1_AfterSelect:
     ''' </summary>
     Private Sub addCard_Click()
         'Adds a card to the currently selected group
-        Dim tempGroup As New TreeNode
+        Dim tempGroup As TreeNode
         Dim tempLoop As TreeNode
         Dim I As Integer
         Dim N As Integer
@@ -657,7 +654,7 @@ End_TreeView1_AfterSelect:
     ''' </summary>
     Private Sub updateCatagoryNode(ByVal parentNode As TreeNode)
         Dim totalDevices As Integer
-        Dim tempNode As New TreeNode
+        Dim tempNode As TreeNode
         Dim loopNum As Integer
 
         loopNum = parentNode.Tag
@@ -1181,7 +1178,7 @@ End_TreeView1_AfterSelect:
         ' The input box starts empty here, unlike the typed-digit path in TreeView1_KeyPress.
         input.txtInput.Text = ""
         input.setLoopNum(loopNum)
-        Dim dialogueBoxResult As New DialogResult
+        Dim dialogueBoxResult As DialogResult
         dialogueBoxResult = input.ShowDialog()
 
         If dialogueBoxResult = Windows.Forms.DialogResult.OK Then

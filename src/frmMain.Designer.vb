@@ -39,7 +39,7 @@ Partial Class frmMain
         Me.ProgressBarStandby = New System.Windows.Forms.ProgressBar
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip
         Me.FileToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.ReportToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.NewConfigurationToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.OpenConfigurationToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.SaveConfigurationToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ShowMainsPoweredInterfaceToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -50,7 +50,7 @@ Partial Class frmMain
         Me.MinutesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.MinutesToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
         Me.MinutesToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem
-        Me.ReportToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
+        Me.ReportToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.OpenReportToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.GenerateShortReportToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.GenerateFullReportToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -129,7 +129,7 @@ Partial Class frmMain
         'ContextMenuCompact
         '
         Me.ContextMenuCompact.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AddRS485RepeatPanelToolStripMenuItem})
-        Me.ContextMenuCompact.Name = "ContextMenuCards"
+        Me.ContextMenuCompact.Name = "ContextMenuCompact"
         Me.ContextMenuCompact.Size = New System.Drawing.Size(203, 26)
         '
         'AddRS485RepeatPanelToolStripMenuItem
@@ -159,7 +159,7 @@ Partial Class frmMain
         'ContextMenuSetCurrent
         '
         Me.ContextMenuSetCurrent.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SetCircuitCurrentToolStripMenuItem})
-        Me.ContextMenuSetCurrent.Name = "ContextMenuMasterAlarms"
+        Me.ContextMenuSetCurrent.Name = "ContextMenuSetCurrent"
         Me.ContextMenuSetCurrent.Size = New System.Drawing.Size(171, 26)
         '
         'SetCircuitCurrentToolStripMenuItem
@@ -223,7 +223,7 @@ Partial Class frmMain
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.AlarmTimeToolStripMenuItem, Me.ReportToolStripMenuItem1, Me.AboutToolStripMenuItem})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.AlarmTimeToolStripMenuItem, Me.ReportToolStripMenuItem, Me.AboutToolStripMenuItem})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Size = New System.Drawing.Size(537, 24)
@@ -232,17 +232,17 @@ Partial Class frmMain
         '
         'FileToolStripMenuItem
         '
-        Me.FileToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ReportToolStripMenuItem, Me.OpenConfigurationToolStripMenuItem, Me.SaveConfigurationToolStripMenuItem, Me.ShowMainsPoweredInterfaceToolStripMenuItem, Me.ExitToolStripMenuItem})
+        Me.FileToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NewConfigurationToolStripMenuItem, Me.OpenConfigurationToolStripMenuItem, Me.SaveConfigurationToolStripMenuItem, Me.ShowMainsPoweredInterfaceToolStripMenuItem, Me.ExitToolStripMenuItem})
         Me.FileToolStripMenuItem.Name = "FileToolStripMenuItem"
         Me.FileToolStripMenuItem.Size = New System.Drawing.Size(35, 20)
         Me.FileToolStripMenuItem.Text = "File"
         '
-        'ReportToolStripMenuItem
+        'NewConfigurationToolStripMenuItem
         '
-        Me.ReportToolStripMenuItem.Name = "ReportToolStripMenuItem"
-        Me.ReportToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.N), System.Windows.Forms.Keys)
-        Me.ReportToolStripMenuItem.Size = New System.Drawing.Size(213, 22)
-        Me.ReportToolStripMenuItem.Text = "New Configuration"
+        Me.NewConfigurationToolStripMenuItem.Name = "NewConfigurationToolStripMenuItem"
+        Me.NewConfigurationToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.N), System.Windows.Forms.Keys)
+        Me.NewConfigurationToolStripMenuItem.Size = New System.Drawing.Size(213, 22)
+        Me.NewConfigurationToolStripMenuItem.Text = "New Configuration"
         '
         'OpenConfigurationToolStripMenuItem
         '
@@ -313,12 +313,12 @@ Partial Class frmMain
         Me.MinutesToolStripMenuItem2.Size = New System.Drawing.Size(137, 22)
         Me.MinutesToolStripMenuItem2.Text = "90 minutes"
         '
-        'ReportToolStripMenuItem1
+        'ReportToolStripMenuItem
         '
-        Me.ReportToolStripMenuItem1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OpenReportToolStripMenuItem, Me.GenerateShortReportToolStripMenuItem, Me.GenerateFullReportToolStripMenuItem})
-        Me.ReportToolStripMenuItem1.Name = "ReportToolStripMenuItem1"
-        Me.ReportToolStripMenuItem1.Size = New System.Drawing.Size(52, 20)
-        Me.ReportToolStripMenuItem1.Text = "Report"
+        Me.ReportToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OpenReportToolStripMenuItem, Me.GenerateShortReportToolStripMenuItem, Me.GenerateFullReportToolStripMenuItem})
+        Me.ReportToolStripMenuItem.Name = "ReportToolStripMenuItem"
+        Me.ReportToolStripMenuItem.Size = New System.Drawing.Size(52, 20)
+        Me.ReportToolStripMenuItem.Text = "Report"
         '
         'OpenReportToolStripMenuItem
         '
@@ -562,10 +562,10 @@ Partial Class frmMain
     Friend WithEvents ProgressBarStandby As System.Windows.Forms.ProgressBar
     Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
     Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ReportToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NewConfigurationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents OpenConfigurationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SaveConfigurationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ReportToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ReportToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents AboutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents OpenReportToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

@@ -966,7 +966,7 @@ End_TreeView1_AfterSelect:
 
     End Sub
 
-    Private Sub ReportToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReportToolStripMenuItem.Click
+    Private Sub NewConfigurationToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewConfigurationToolStripMenuItem.Click
         Dim returnValue As DialogResult
 
         If configSaved = False Then
@@ -1104,7 +1104,7 @@ End_TreeView1_AfterSelect:
     ''' inputMA as the description. They must match the cases below exactly.
     ''' </summary>
     Private Sub SetCircuitCurrentToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SetCircuitCurrentToolStripMenuItem.Click
-        Dim tempNode As TreeNode, node1 As TreeNode()
+        Dim tempNode As TreeNode, nodeArray As TreeNode()
 
 
         tempNode = TreeView1.SelectedNode
@@ -1121,15 +1121,15 @@ End_TreeView1_AfterSelect:
                 tempNode.Text = "Circuit 1: " & masterAlarmCurrents(1) & "mA"
                 tempNode.ToolTipText = "Master alarms circuit 1 current: " & masterAlarmCurrents(1) & "mA"
 
-                node1 = TreeView1.Nodes.Find("Master Alarms", True)
-                node1(0).ToolTipText = "Master alarms total current: " & masterAlarmCurrents(1) + masterAlarmCurrents(2) & "mA"
+                nodeArray = TreeView1.Nodes.Find("Master Alarms", True)
+                nodeArray(0).ToolTipText = "Master alarms total current: " & masterAlarmCurrents(1) + masterAlarmCurrents(2) & "mA"
 
             Case "Master alarm circuit 2"
                 tempNode.Text = "Circuit 2: " & masterAlarmCurrents(2) & "mA"
                 tempNode.ToolTipText = "Master alarms circuit 2 current: " & masterAlarmCurrents(2) & "mA"
 
-                node1 = TreeView1.Nodes.Find("Master Alarms", True)
-                node1(0).ToolTipText = "Master alarms total current: " & masterAlarmCurrents(1) + masterAlarmCurrents(2) & "mA"
+                nodeArray = TreeView1.Nodes.Find("Master Alarms", True)
+                nodeArray(0).ToolTipText = "Master alarms total current: " & masterAlarmCurrents(1) + masterAlarmCurrents(2) & "mA"
 
             Case "Aux supply"
                 tempNode.Text = "Aux supply: " & auxSupplyCurrent & "mA"

@@ -15,15 +15,14 @@ Module deviceRead
         'dim variables
         Dim CurrentRow As String()
         Dim readerCounter As Integer
-        Dim temp As String
 
         'set counters
         readerCounter = 1 'row 1
         deviceTypeCount = 0
         Dim files() As String = System.IO.Directory.GetFiles(Application.StartupPath + "\devices")
-        For Each x In files 'files in \devices\
+        For Each deviceFile In files 'files in \devices\
             ' The match is case-sensitive, so a file ending .TXT is skipped.
-            If (Right(x, 4) = ".txt") Then 'only if .txt
+            If (Right(deviceFile, 4) = ".txt") Then 'only if .txt
 
                 ' deviceTypeCount goes up once per file, while readerCounter goes up once per
                 ' record read. The two agree only when each file holds exactly one complete
@@ -31,9 +30,8 @@ Module deviceRead
                 deviceTypeCount = deviceTypeCount + 1
                 'file read routine from devices\ folder
                 '***************************************************************
-                temp = x
 
-                Dim MyDeviceReader As New FileIO.TextFieldParser(temp)
+                Dim MyDeviceReader As New FileIO.TextFieldParser(deviceFile)
                 MyDeviceReader.TextFieldType = FileIO.FieldType.Delimited
                 MyDeviceReader.SetDelimiters(",")
 
@@ -90,7 +88,7 @@ Module deviceRead
                     Catch ex As FileIO.MalformedLineException
                         MsgBox("Line " & ex.Message & "is not valid and will be skipped.")
                     Catch ex As NullReferenceException
-                        MsgBox(temp & " ends before its record is complete. The record will be skipped.")
+                        MsgBox(deviceFile & " ends before its record is complete. The record will be skipped.")
                     End Try
 
                 Loop

@@ -691,17 +691,16 @@ Public Class frmInterface
     ''' </summary>
     Private Function pack(ByVal tempString As String, ByVal length As Integer) As String
         ' this function packs the substring into a string of a certain length for uniform spacing.
-        Dim b, c As Integer
-        c = Len(tempString)
-        b = length - c  'b is number of spaces to add
-        If b <= 0 Then
+        Dim numSpaces, I As Integer
+        numSpaces = length - Len(tempString)
+        If numSpaces <= 0 Then
             ' there is no spaces to add
             pack = tempString
         Else
-            ' Add b number of spaces onto the string
-            For c = 1 To b
+            ' Add numSpaces spaces onto the string
+            For I = 1 To numSpaces
                 tempString = tempString & " "
-            Next c
+            Next I
             pack = tempString
         End If
     End Function
@@ -763,7 +762,7 @@ Public Class frmInterface
         ' this sub opens the configuration file
         Dim objReader As New System.IO.StreamReader(filename)
         Dim node As TreeNode
-        Dim no_of_objects, message As Integer
+        Dim no_of_objects, objectNumber As Integer
         Dim key As String
         Dim Current As Double
         Dim tempString As String
@@ -793,7 +792,7 @@ Public Class frmInterface
         no_of_objects = Val(objReader.ReadLine())
         ' now read in the configuration from disk
 
-        For message = 1 To no_of_objects
+        For objectNumber = 1 To no_of_objects
             key = objReader.ReadLine()
             Current = Val(objReader.ReadLine())
             Select Case key

@@ -90,35 +90,35 @@ Public Class input
                 ' entry replaces it. With constraint 10, group counts 3, 2, 0, 1, 0 and the
                 ' selected type at 2, the maximum is 10 - 6 + 2 = 6.
                 maxAllowed = deviceArray(currentSelection).constraint
-                Dim numTemp() As TreeNode
-                Dim numTemp2 As Integer
+                Dim foundNodes() As TreeNode
+                Dim deviceIndex As Integer
 
                 '34410 inc. zone
-                numTemp = frmMain.TreeView1.Nodes.Find("S4-34410 Single Channel Input Interface (inc. zone)", True)
+                foundNodes = frmMain.TreeView1.Nodes.Find("S4-34410 Single Channel Input Interface (inc. zone)", True)
                 ' Each search must find at least one node or indexing the result fails. The node's
                 ' Tag holds the index into deviceQuantities.
-                numTemp2 = numTemp(0).Tag
-                maxAllowed -= loopArray(loopNum).deviceQuantities(numTemp2)
+                deviceIndex = foundNodes(0).Tag
+                maxAllowed -= loopArray(loopNum).deviceQuantities(deviceIndex)
 
                 '34410 exc. zone
-                numTemp = frmMain.TreeView1.Nodes.Find("S4-34410 Single Channel Input Interface (exc. zone)", True)
-                numTemp2 = numTemp(0).Tag
-                maxAllowed -= loopArray(loopNum).deviceQuantities(numTemp2)
+                foundNodes = frmMain.TreeView1.Nodes.Find("S4-34410 Single Channel Input Interface (exc. zone)", True)
+                deviceIndex = foundNodes(0).Tag
+                maxAllowed -= loopArray(loopNum).deviceQuantities(deviceIndex)
 
                 '34420
-                numTemp = frmMain.TreeView1.Nodes.Find("S4-34420 Single Channel Output Interface", True)
-                numTemp2 = numTemp(0).Tag
-                maxAllowed -= loopArray(loopNum).deviceQuantities(numTemp2)
+                foundNodes = frmMain.TreeView1.Nodes.Find("S4-34420 Single Channel Output Interface", True)
+                deviceIndex = foundNodes(0).Tag
+                maxAllowed -= loopArray(loopNum).deviceQuantities(deviceIndex)
 
                 '34411
-                numTemp = frmMain.TreeView1.Nodes.Find("S4-34411 Medium Voltage Output Interface", True)
-                numTemp2 = numTemp(0).Tag
-                maxAllowed -= loopArray(loopNum).deviceQuantities(numTemp2)
+                foundNodes = frmMain.TreeView1.Nodes.Find("S4-34411 Medium Voltage Output Interface", True)
+                deviceIndex = foundNodes(0).Tag
+                maxAllowed -= loopArray(loopNum).deviceQuantities(deviceIndex)
 
                 '34415
-                numTemp = frmMain.TreeView1.Nodes.Find("S4-34415 Medium Voltage Output Interface", True)
-                numTemp2 = numTemp(0).Tag
-                maxAllowed -= loopArray(loopNum).deviceQuantities(numTemp2)
+                foundNodes = frmMain.TreeView1.Nodes.Find("S4-34415 Medium Voltage Output Interface", True)
+                deviceIndex = foundNodes(0).Tag
+                maxAllowed -= loopArray(loopNum).deviceQuantities(deviceIndex)
 
                 'Add back on the device count for the device type required
                 'as was just subtracted.
@@ -137,23 +137,23 @@ Public Class input
                 ' Same subtract-then-add-back rule as the single channel group, over three types.
                 maxAllowed = deviceArray(currentSelection).constraint
 
-                Dim numTemp() As TreeNode
-                Dim numTemp2 As Integer
+                Dim foundNodes() As TreeNode
+                Dim deviceIndex As Integer
 
                 '34450 inc. zone
-                numTemp = frmMain.TreeView1.Nodes.Find("S4-34450 Four Channel I/O Interface (inc. zone)", True)
-                numTemp2 = numTemp(0).Tag
-                maxAllowed -= loopArray(loopNum).deviceQuantities(numTemp2)
+                foundNodes = frmMain.TreeView1.Nodes.Find("S4-34450 Four Channel I/O Interface (inc. zone)", True)
+                deviceIndex = foundNodes(0).Tag
+                maxAllowed -= loopArray(loopNum).deviceQuantities(deviceIndex)
 
                 '34450 exc. zone
-                numTemp = frmMain.TreeView1.Nodes.Find("S4-34450 Four Channel I/O Interface (exc. zone)", True)
-                numTemp2 = numTemp(0).Tag
-                maxAllowed -= loopArray(loopNum).deviceQuantities(numTemp2)
+                foundNodes = frmMain.TreeView1.Nodes.Find("S4-34450 Four Channel I/O Interface (exc. zone)", True)
+                deviceIndex = foundNodes(0).Tag
+                maxAllowed -= loopArray(loopNum).deviceQuantities(deviceIndex)
 
                 '34440
-                numTemp = frmMain.TreeView1.Nodes.Find("34440 Mains Powered Interface", True)
-                numTemp2 = numTemp(0).Tag
-                maxAllowed -= loopArray(loopNum).deviceQuantities(numTemp2)
+                foundNodes = frmMain.TreeView1.Nodes.Find("34440 Mains Powered Interface", True)
+                deviceIndex = foundNodes(0).Tag
+                maxAllowed -= loopArray(loopNum).deviceQuantities(deviceIndex)
 
                 'Add back on the device count for the device type required
                 'as was just subtracted.
